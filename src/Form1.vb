@@ -41,8 +41,12 @@ Public Class Form1
             Dim picksrc As String
             If System.IO.File.Exists(inpath) Then
                 ' A dropped file is copied into a sibling folder built from its name parts, e.g.
-                ' C:\a\b.txt into C:\a\b_.txt\, because CreateZip takes a folder.
+                ' C:\a\b.txt into C:\a\b_.txt\, because CreateZip takes a folder. A name already in use
+                ' is the user's, so "_" is added until the name is free.
                 picksrc = System.IO.Path.GetDirectoryName(inpath) + "\" + System.IO.Path.GetFileNameWithoutExtension(inpath) + "_" + System.IO.Path.GetExtension(inpath)
+                Do While System.IO.Directory.Exists(picksrc) OrElse System.IO.File.Exists(picksrc)
+                    picksrc += "_"
+                Loop
                 System.IO.Directory.CreateDirectory(picksrc)
                 System.IO.File.Copy(inpath, picksrc + "\" + System.IO.Path.GetFileName(inpath))
             Else
@@ -54,12 +58,14 @@ Public Class Form1
 
             zipEngine.CreateEmptyDirectories = True
             zipEngine.UseZip64 = ICSharpCode.SharpZipLib.Zip.UseZip64.Dynamic
-            zipEngine.CreateZip(outpath, picksrc, outputtopdir, Nothing, Nothing)
-
-            If System.IO.File.Exists(inpath) Then
-                ' Removes only the temporary copy folder; a dropped folder is left in place.
-                System.IO.Directory.Delete(picksrc, True)
-            End If
+            Try
+                zipEngine.CreateZip(outpath, picksrc, outputtopdir, Nothing, Nothing)
+            Finally
+                If System.IO.File.Exists(inpath) Then
+                    ' Removes only the temporary copy folder, also when zipping fails; a dropped folder is left in place.
+                    System.IO.Directory.Delete(picksrc, True)
+                End If
+            End Try
             ' The loop runs on the UI thread, so repaint here to show progress.
             Me.Update()
             ProgressBar1.Value = i

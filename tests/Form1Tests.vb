@@ -70,6 +70,8 @@ Public Class Form1Tests
         Dim folder = Path.Combine(dir, "f")
         System.IO.File.WriteAllText(file, "a")
         System.IO.File.WriteAllText(file & ".zip", "old")
+        Dim own = Directory.CreateDirectory(Path.Combine(dir, "a_.txt")).FullName
+        System.IO.File.WriteAllText(Path.Combine(own, "keep.txt"), "k")
         Directory.CreateDirectory(Path.Combine(folder, "s"))
         Directory.CreateDirectory(Path.Combine(folder, "empty"))
         System.IO.File.WriteAllText(Path.Combine(folder, "s", "b.txt"), "b")
@@ -78,7 +80,8 @@ Public Class Form1Tests
         ClickRun()
 
         Assert.Equal({"a.txt"}, Entries(file & ".zip"))
-        Assert.False(Directory.Exists(Path.Combine(dir, "a_.txt")))
+        Assert.Equal({own, folder}, Directory.GetDirectories(dir).OrderBy(Function(name) name))
+        Assert.True(System.IO.File.Exists(Path.Combine(own, "keep.txt")))
         Assert.Equal({"empty/", "s/b.txt"}, Entries(folder & ".zip"))
         Dim bar = CType(form.Controls("ProgressBar1"), ProgressBar)
         Assert.Equal(bar.Maximum, bar.Value)
