@@ -28,7 +28,7 @@ Public Class Form1
         End If
 
         ' Passed as CreateZip's recurse flag, so subfolders are included.
-        Dim outputtopdir As Boolean = True
+        Dim recurse As Boolean = True
 
         ' Value is set to the item index, so 3 items give Maximum 2 and values 0 to 2.
         ProgressBar1.Maximum = ListBox1.Items.Count - 1
@@ -59,7 +59,7 @@ Public Class Form1
             zipEngine.CreateEmptyDirectories = True
             zipEngine.UseZip64 = ICSharpCode.SharpZipLib.Zip.UseZip64.Dynamic
             Try
-                zipEngine.CreateZip(outpath, picksrc, outputtopdir, Nothing, Nothing)
+                zipEngine.CreateZip(outpath, picksrc, recurse, Nothing, Nothing)
             Finally
                 If System.IO.File.Exists(inpath) Then
                     ' Removes only the temporary copy folder, also when zipping fails; a dropped folder is left in place.
