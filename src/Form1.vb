@@ -36,7 +36,6 @@ Public Class Form1
         For i As Long = 0 To ListBox1.Items.Count - 1
             Dim inpath As String = ListBox1.Items(i).ToString
             Dim outpath As String = ListBox1.Items(i).ToString & ".zip"
-            Dim filename As New System.IO.FileInfo(inpath)
 
             Dim picksrc As String
             If System.IO.File.Exists(inpath) Then
@@ -50,7 +49,7 @@ Public Class Form1
                 System.IO.Directory.CreateDirectory(picksrc)
                 System.IO.File.Copy(inpath, picksrc + "\" + System.IO.Path.GetFileName(inpath))
             Else
-                picksrc = "" + inpath
+                picksrc = inpath
             End If
 
 
